@@ -6,6 +6,7 @@ Imports System.EnterpriseServices
 Imports System.IO
 
 Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponent
+    Implements IPipelineComponent, IPipelineComponentAdmin
 
     ' Declare member variables for configuration data values.
     Dim m_strFileLocation As String
@@ -15,7 +16,7 @@ Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponen
     ''' SetConfigData must run first; until then both paths are Nothing and opening the writers
     ''' throws.
     ''' </summary>
-    Public Function Execute(ByVal dispOrder As Object, ByVal dispContext As Object, ByVal Flag As Integer) As Integer
+    Public Function Execute(ByVal dispOrder As Object, ByVal dispContext As Object, ByVal Flag As Integer) As Integer Implements IPipelineComponent.Execute
         Dim Writer As StreamWriter
         Dim LogWriter As StreamWriter
 
@@ -46,14 +47,14 @@ Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponen
     ''' <summary>
     ''' Returns the paths as last set, including any defaults SetConfigData chose.
     ''' </summary>
-    Public Function GetConfigData() As Object
+    Public Function GetConfigData() As Object Implements IPipelineComponentAdmin.GetConfigData
         Dim pcbConfigDict = New DictionaryClass()
         pcbConfigDict.Value("File_Location") = m_strFileLocation
         pcbConfigDict.Value("LogFile_Location") = m_strLogFileLocation
         Return pcbConfigDict
     End Function
 
-    Public Sub SetConfigData(ByVal ConfigDictionary As Object)
+    Public Sub SetConfigData(ByVal ConfigDictionary As Object) Implements IPipelineComponentAdmin.SetConfigData
         Dim dctConfigDict As IDictionary
 
         ' Convert the object to its proper type before using it.
@@ -82,7 +83,7 @@ Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponen
         End If
     End Sub
 
-    Public Sub EnableDesign(ByVal Enable As Integer)
+    Public Sub EnableDesign(ByVal Enable As Integer) Implements IPipelineComponent.EnableDesign
     End Sub
 
 End Class

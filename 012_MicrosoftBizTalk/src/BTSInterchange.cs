@@ -149,8 +149,8 @@ namespace Microsoft.BizTalk
 			Interchange oInterchange = new InterchangeClass();
 			string sSubmissionHandle = "";
 
-			// A new COM Interchange object is created on every call and released in the finally
-			// block whether or not the submission throws, so this instance never holds an
+			// A new Interchange object is created on every call and, when it is a COM object, released
+			// in the finally block whether or not the submission throws, so this instance never holds an
 			// interchange between calls.
 			try
 			{
@@ -177,8 +177,9 @@ namespace Microsoft.BizTalk
 			}
 			finally
 			{
-				// we need to release com object
-				Marshal.ReleaseComObject(oInterchange);
+				// we need to release com object; an interchange that is no COM object has nothing to release
+				if (Marshal.IsComObject(oInterchange))
+					Marshal.ReleaseComObject(oInterchange);
 			}
 
 		}//Submit
@@ -281,8 +282,9 @@ namespace Microsoft.BizTalk
 			}
 			finally
 			{
-				// release com object
-				Marshal.ReleaseComObject(oInterchange);
+				// release com object, when it is one
+				if (Marshal.IsComObject(oInterchange))
+					Marshal.ReleaseComObject(oInterchange);
 			}
 
 		}  //end SubmitSync

@@ -11,6 +11,7 @@ Public Class CreditCheckerNetVB
 	'Sample Component which does all the work
 
 
+	<System.Web.Services.WebMethod()> _
 	Public Function CheckCredit1(ByVal ssn As Object) As Boolean
 
 

@@ -17,6 +17,7 @@ namespace CreditCheckerNet
 
         }
 
+        [System.Web.Services.WebMethod]
         public bool CheckCredit1(object ssn)
         {
 
