@@ -2,11 +2,11 @@
 # Stand-in for the web server that hosts the suite's web services: nginx on 127.0.0.1:80 hands
 # every request to fastcgi-mono-server4, which serves each virtual folder below from its folder.
 # Run it after the build (the folders' bin/ hold the assemblies). A second start leaves the
-# running server alone. Logs and configuration go to $WEBSERVER_DIR (default /tmp/suite-web).
+# running server alone. Logs and configuration go to run/web/.
 set -e
 root=$(cd "$(dirname "$0")/.." && pwd)
-dir=${WEBSERVER_DIR:-/tmp/suite-web}
-port=${FASTCGI_PORT:-9000}
+dir=$root/run/web
+port=9000
 mkdir -p "$dir"
 
 if [ -f "$dir/nginx.pid" ] && kill -0 "$(cat "$dir/nginx.pid")" 2>/dev/null; then
