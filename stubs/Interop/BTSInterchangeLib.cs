@@ -23,24 +23,27 @@ namespace Microsoft.BizTalk.BTSInterchangeLib
     {
         public string Submit(BIZTALK_OPENNESS_TYPE lOpenness, string Document, string DocName, string SourceQualifier, string SourceID, string DestQualifier, string DestID, string ChannelName, string FilePath, string EnvelopeName, int PassThrough)
         {
-            return Accept(Document, ChannelName).Key;
+            XmlElement root;
+            return Accept(Document, ChannelName, out root);
         }
 
         public void SubmitSync(BIZTALK_OPENNESS_TYPE lOpenness, string Document, string DocName, string SourceQualifier, string SourceID, string DestQualifier, string DestID, string ChannelName, string FilePath, string EnvelopeName, int PassThrough, ref object SubmissionHandle, ref object ResponseDocument)
         {
-            var accepted = Accept(Document, ChannelName);
-            SubmissionHandle = accepted.Key;
+            XmlElement root;
+            string handle = Accept(Document, ChannelName, out root);
+            SubmissionHandle = handle;
             // The response carries the submitted document inside an element naming its handle.
-            ResponseDocument = "<Response SubmissionHandle=\"" + accepted.Key + "\">" + accepted.Value.OuterXml + "</Response>";
+            ResponseDocument = "<Response SubmissionHandle=\"" + handle + "\">" + root.OuterXml + "</Response>";
         }
 
-        private static System.Collections.Generic.KeyValuePair<string, XmlElement> Accept(string document, string channel)
+        private static string Accept(string document, string channel, out XmlElement root)
         {
             XmlDocument xml = new XmlDocument();
             xml.LoadXml(document);
+            root = xml.DocumentElement;
             string handle = Guid.NewGuid().ToString("B").ToUpperInvariant();
-            Console.Error.WriteLine("{0}\t{1}\t{2}", handle, channel, xml.DocumentElement.OuterXml);
-            return new System.Collections.Generic.KeyValuePair<string, XmlElement>(handle, xml.DocumentElement);
+            Console.Error.WriteLine("{0}\t{1}\t{2}", handle, channel, root.OuterXml);
+            return handle;
         }
     }
 }
