@@ -80,9 +80,9 @@ namespace Microsoft.BizTalk
 				DestQualifier = sDestQualifier;
 				DestID = sDestID;
 				ChannelName = sChannelName;
-				// Only these seven values are stored here. FilePath, EnvelopeName and PassThrough
-				// keep whatever the fields already hold (initially "" and 0), and the
-				// parameterless Submit and SubmitSync pass those field values.
+				FilePath = sFilePath;
+				EnvelopeName = sEnvelopeName;
+				PassThrough = nPassThrough;
 				ParamSet = true; //can't submit without these params
 
 			}

@@ -40,9 +40,9 @@ namespace SuiteTests
         {
             BTSInterchange bi = NewInterchange();
             string response = null;
-            string handle = bi.Submit(BIZTALK_OPENNESS_TYPE.BIZTALK_OPENNESS_TYPE_NOTOPEN, "<a/>", "", "", "", "", "", "chOther", "", "", 0, true);
+            string handle = bi.Submit(BIZTALK_OPENNESS_TYPE.BIZTALK_OPENNESS_TYPE_NOTOPEN, "<a/>", "", "", "", "", "", "chOther", "a.xml", "envA", 1, true);
             Assert.Equal(handle, bi.SubmissionHandle);
-            Assert.Equal("chOther", bi.ChannelName);
+            Assert.Equal("chOther|a.xml|envA|1", string.Join("|", bi.ChannelName, bi.FilePath, bi.EnvelopeName, bi.PassThrough));
             bi.SubmitSync(BIZTALK_OPENNESS_TYPE.BIZTALK_OPENNESS_TYPE_NOTOPEN, "<b/>", "", "", "", "", "", "chThird", "", "", 0, ref response, false);
             Assert.Equal(handle, bi.SubmissionHandle);
             Assert.Equal("chOther", bi.ChannelName);
