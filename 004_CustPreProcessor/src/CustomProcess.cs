@@ -24,23 +24,19 @@ namespace CustPreProcessor
         void IBTSCustomProcess.Execute(object vDataIn, int nCodePageIn, bool bIsFilePath,
             ref object nCodePageOut, ref object vDataOut)
         {
-            // Set before the path check so the code page is passed back unchanged even when the
-            // input is not a file path.
+            // The code page is passed back unchanged.
             nCodePageOut = nCodePageIn;
-            if (!bIsFilePath)
-            {
-                return;
-            }
             try
             {
-                using (FileStream fs = new FileStream((string)vDataIn, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                // vDataIn is a file path, or the data itself when bIsFilePath is false.
+                using (FileStream fs = bIsFilePath ? new FileStream((string)vDataIn, FileMode.Open, FileAccess.Read, FileShare.ReadWrite) : null)
                 {
                     try
                     {
                         XmlDocument doc1 = new XmlDocument();
                         // No resolver, so loading never fetches external DTDs or entities.
                         doc1.XmlResolver = null;
-                        doc1.Load(fs);
+                        if (bIsFilePath) doc1.Load(fs); else doc1.LoadXml((string)vDataIn);
 
                         // Each line throws if POHeader or the named attribute is missing; the
                         // outer handlers rewrap that failure.

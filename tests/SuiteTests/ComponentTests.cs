@@ -26,13 +26,13 @@ namespace SuiteTests
         }
 
         [Fact]
-        public void CustomProcess_passes_data_that_is_no_file_path_by()
+        public void CustomProcess_sets_the_header_of_data_that_is_no_file_path()
         {
             IBTSCustomProcess process = new CustPreProcessor.CustomProcess();
             object codePage = null, data = null;
-            process.Execute("<CommonPO/>", 65001, false, ref codePage, ref data);
+            process.Execute("<CommonPO><POHeader Purpose=\"P\" Type=\"T\" Number=\"1\" CreationDate=\"2026-01-01\"/></CommonPO>", 65001, false, ref codePage, ref data);
             Assert.Equal(65001, codePage);
-            Assert.Null(data);
+            Assert.StartsWith("<CommonPO><POHeader Purpose=\"XX\" Type=\"YY\" Number=\"ZZ\"", (string)data);
         }
 
         [Fact]

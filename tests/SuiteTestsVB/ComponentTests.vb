@@ -23,12 +23,12 @@ Public Class ComponentTests
     End Sub
 
     <Fact>
-    Public Sub CustPreProcessorVB_passes_other_data_by_and_wraps_a_missing_attribute()
+    Public Sub CustPreProcessorVB_sets_the_header_of_data_that_is_no_file_path_and_wraps_a_missing_attribute()
         Dim process As IBTSCustomProcess = New CustPreProcessorVB.CustPreProcessorVB()
         Dim codePage As Object = Nothing, data As Object = Nothing
-        process.Execute("<CommonPO/>", 65001, False, codePage, data)
+        process.Execute("<CommonPO><POHeader Purpose=""P"" Type=""T"" Number=""1"" CreationDate=""2026-01-01""/></CommonPO>", 65001, False, codePage, data)
         Assert.Equal(65001, codePage)
-        Assert.Null(data)
+        Assert.StartsWith("<CommonPO><POHeader Purpose=""XX"" Type=""YY"" Number=""ZZ""", data)
 
         Dim file = Path.GetTempFileName()
         System.IO.File.WriteAllText(file, "<CommonPO><POHeader Purpose=""P"" Type=""T"" CreationDate=""2026-01-01""/></CommonPO>")
@@ -49,9 +49,10 @@ Public Class ComponentTests
     End Sub
 
     <Fact>
-    Public Sub AICBTSAppIntVB_gives_nothing_for_a_message_without_an_order_header()
+    Public Sub AICBTSAppIntVB_refuses_a_message_without_an_order_header()
         Dim aic As IBTSAppIntegration = New AppIntVB.AICBTSAppIntVB()
-        Assert.Null(aic.ProcessMessage("<CommonPayment/>"))
+        Dim e = Assert.Throws(Of Exception)(Function() aic.ProcessMessage("<CommonPayment/>"))
+        Assert.IsType(Of NullReferenceException)(e.InnerException)
     End Sub
 
     <Fact>
