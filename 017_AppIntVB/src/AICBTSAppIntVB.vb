@@ -45,7 +45,9 @@ Public Class AICBTSAppIntVB
 
 			'Return your modified document in a string
 			Return xmlDoc.OuterXml
-		Catch
+		Catch e As Exception
+			' The caller gets the error, with the original as inner exception.
+			Throw New Exception(e.Message, e)
 		End Try
 
 	End Function 
