@@ -94,11 +94,16 @@ Public Class Form1
         Dim sMoniker As String = "sked:///" & _
             Application.StartupPath & "\..\..\CreditCheckApp\CreditCheckOCWS.skx" & _
             "/" & "CreditCheck"
-        ' CInt throws on empty, non-numeric or out-of-range text before any component call, and
-        ' rounds "2.5" to 2.
-        Dim accountNumber As Integer = CInt(textAccountNumber.Text)
+        Try
+            ' CInt throws on empty, non-numeric or out-of-range text before any component call, and
+            ' rounds "2.5" to 2.
+            Dim accountNumber As Integer = CInt(textAccountNumber.Text)
 
-        Dim accessStatus As Object = RunSked(sMoniker, accountNumber)
+            Dim accessStatus As Object = RunSked(sMoniker, accountNumber)
+        Catch ex As Exception
+            ' A bad account number or a failed schedule call is shown, and the form stays open.
+            MessageBox.Show(ex.Message)
+        End Try
 
     End Sub
 End Class
