@@ -18,12 +18,12 @@ Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponen
     ''' </summary>
     Public Function Execute(ByVal dispOrder As Object, ByVal dispContext As Object, ByVal Flag As Integer) As Integer Implements IPipelineComponent.Execute
         Dim Writer As StreamWriter
-        Dim LogWriter As StreamWriter
+        Dim LogWriter As StreamWriter = Nothing
 
         ' Each call overwrites both files, so they hold only the latest document.
         Writer = New StreamWriter(m_strFileLocation)
-        LogWriter = New StreamWriter(m_strLogFileLocation)
         Try
+            LogWriter = New StreamWriter(m_strLogFileLocation)
             Dim DispOrderDic As IDictionary
             DispOrderDic = dispOrder
             ' Log fields go one per line in a fixed order; a value CStr cannot convert, such as
@@ -40,7 +40,7 @@ Public Class AICPipeCompVB : Inherits System.EnterpriseServices.ServicedComponen
         Finally
             ' Closing flushes buffered text and releases both files even when a conversion throws.
             Writer.Close()
-            LogWriter.Close()
+            If LogWriter IsNot Nothing Then LogWriter.Close()
         End Try
     End Function
 

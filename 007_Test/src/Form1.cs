@@ -102,9 +102,8 @@ namespace Test
 			// Deserialize throws InvalidOperationException unless the file's root element is
 			// CommonInvoice, matching the XmlRoot on that class.
 			XmlSerializer  commonInvoiceSerializer = new XmlSerializer(typeof(CommonInvoice));
-			FileStream fsread=new FileStream(@"c:\eProcurementSample\Instances\CommonInvoice_Instance.xml", FileMode.Open, FileAccess.Read);
-			objCommonInvoice = (CommonInvoice)commonInvoiceSerializer.Deserialize( fsread);			
-			fsread.Close();
+			using (FileStream fsread=new FileStream(@"c:\eProcurementSample\Instances\CommonInvoice_Instance.xml", FileMode.Open, FileAccess.Read))
+				objCommonInvoice = (CommonInvoice)commonInvoiceSerializer.Deserialize( fsread);
 			// Each click builds a new proxy aimed at the address set in its constructor. The call
 			// blocks the UI thread until the service replies.
 			Hub_services test = new Hub_services ();
@@ -117,9 +116,8 @@ namespace Test
 			PaymentAck objPaymentAck;
 			XmlSerializer  PaymentAckSerializer = new XmlSerializer (typeof(PaymentAck ));
 			
-			FileStream fsread=new FileStream(@"c:\eProcurementSample\Instances\Paymentack_Instance.xml", FileMode.Open, FileAccess.Read);
-			objPaymentAck = (PaymentAck )PaymentAckSerializer.Deserialize( fsread);			
-			fsread.Close();
+			using (FileStream fsread=new FileStream(@"c:\eProcurementSample\Instances\Paymentack_Instance.xml", FileMode.Open, FileAccess.Read))
+				objPaymentAck = (PaymentAck )PaymentAckSerializer.Deserialize( fsread);
 			Hub_services test = new Hub_services ();
 			// The service takes only the Ack_Header array, so the PaymentAck wrapper read from the
 			// file is not sent.

@@ -101,13 +101,13 @@ namespace Test_supplier
 			XmlSerializer oPO_serializer = new XmlSerializer(typeof(PurchaseOrder));
    			// The path is fixed; if the file is absent, FileStream throws here and no request is
    			// sent.
-   			FileStream PO_stream = new FileStream("c:\\eProcurementSample\\Instances\\CommonPO_Instance.xml",FileMode.Open, FileAccess.Read);
+			PurchaseOrder oCommonPO;
 			// The file's root element must be CommonPO, as set by XmlRoot on PurchaseOrder, or
 			// Deserialize throws InvalidOperationException.
-			PurchaseOrder oCommonPO = (PurchaseOrder) oPO_serializer.Deserialize(PO_stream);
+   			using (FileStream PO_stream = new FileStream("c:\\eProcurementSample\\Instances\\CommonPO_Instance.xml",FileMode.Open, FileAccess.Read))
+				oCommonPO = (PurchaseOrder) oPO_serializer.Deserialize(PO_stream);
 			// The file is released before the web call, which may block for the whole network
 			// round trip.
-			PO_stream.Close();
 			// The call runs on the UI thread, so the form stops responding until the reply arrives
 			// or the proxy times out.
 			string sResponse = oSupplier_services.Process_PO(oCommonPO);
@@ -121,10 +121,10 @@ namespace Test_supplier
 			//To test the web service, create the CommonPayment class by deserializing
 			//the instance in CommonPayment_Instance.xml
 			XmlSerializer oPayment_serializer = new XmlSerializer(typeof(CommonPayment));
-   			FileStream Payment_stream = new FileStream("c:\\eProcurementSample\\Instances\\CommonPayment_Instance.xml",FileMode.Open, FileAccess.Read);
+			CommonPayment oCommonPayment;
 			// Here the root element must be CommonPayment.
-			CommonPayment oCommonPayment = (CommonPayment) oPayment_serializer.Deserialize(Payment_stream);
-			Payment_stream.Close();
+   			using (FileStream Payment_stream = new FileStream("c:\\eProcurementSample\\Instances\\CommonPayment_Instance.xml",FileMode.Open, FileAccess.Read))
+				oCommonPayment = (CommonPayment) oPayment_serializer.Deserialize(Payment_stream);
 			string sResponse = oSupplier_services.Process_payment(oCommonPayment);
 			MessageBox.Show(sResponse);
 		}
