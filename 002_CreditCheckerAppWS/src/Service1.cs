@@ -111,9 +111,7 @@ namespace CreditCheckerAppWS
 			}
 			else 
 			{
-				ApplicationException cfgException = new
-					ApplicationException("no registry entry for Sked_path");
-				throw cfgException;
+				throw new ApplicationException("no registry entry for Sked_path");
 			}
 
 			return(RunSked(skedLocation, AccountNumber));

@@ -114,7 +114,7 @@ namespace Microsoft.BizTalk
 
 				// Passing false for bSetParams means this call leaves the saved settings and
 				// SubmissionHandle as they are.
-				return Submit(OpennessType,sDocument,DocName, SrcQualifier, SrcID, DestQualifier, DestID, ChannelName, FilePath, EnvelopeName, PassThrough, false);;
+				return Submit(OpennessType,sDocument,DocName, SrcQualifier, SrcID, DestQualifier, DestID, ChannelName, FilePath, EnvelopeName, PassThrough, false);
 			}
 			catch(System.Exception sysExc)
 			{
@@ -204,7 +204,7 @@ namespace Microsoft.BizTalk
 
 				// Passing false for bSetParams means this call leaves the saved settings and
 				// SubmissionHandle as they are. The response is written through sResponseDocument.
-				return SubmitSync(OpennessType,sDocument,DocName, SrcQualifier, SrcID, DestQualifier, DestID, ChannelName, FilePath, EnvelopeName, PassThrough, ref sResponseDocument, false);;
+				return SubmitSync(OpennessType,sDocument,DocName, SrcQualifier, SrcID, DestQualifier, DestID, ChannelName, FilePath, EnvelopeName, PassThrough, ref sResponseDocument, false);
 			}
 			catch(System.Exception sysExc)
 			{
@@ -333,7 +333,7 @@ namespace Microsoft.BizTalk
 					sXml = sXml + "</TextMsg>";
 
 					// submit the simple text message to the VZW alerts adapter
-					string sResult = oVZWAlerts.Submit(sXml);
+					oVZWAlerts.Submit(sXml);
 					
 					
 				}

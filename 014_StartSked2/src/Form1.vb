@@ -99,7 +99,7 @@ Public Class Form1
             ' rounds "2.5" to 2.
             Dim accountNumber As Integer = CInt(textAccountNumber.Text)
 
-            Dim accessStatus As Object = RunSked(sMoniker, accountNumber)
+            RunSked(sMoniker, accountNumber)
         Catch ex As Exception
             ' A bad account number or a failed schedule call is shown, and the form stays open.
             MessageBox.Show(ex.Message)
