@@ -14,9 +14,9 @@ if [ -f "$dir/nginx.pid" ] && kill -0 "$(cat "$dir/nginx.pid")" 2>/dev/null; the
     exit 0
 fi
 
-apps=/CreditCheckerNetOCWS:$root/018_CreditCheckerNet/src
-apps=$apps,/CreditCheckerNetOCWSVB:$root/013_CreditCheckerNetVB/src
-apps=$apps,/CreditCheckerAppWS:$root/002_CreditCheckerAppWS/src
+apps=/CreditCheckerNetOCWS:$root/src/CreditCheckerNet
+apps=$apps,/CreditCheckerNetOCWSVB:$root/src/CreditCheckerNetVB
+apps=$apps,/CreditCheckerAppWS:$root/src/CreditCheckerAppWS
 apps=$apps,/E_proc_Hub_ws:$root/stubs/E_proc_Hub_ws
 apps=$apps,/E_proc_Supplier_ws:$root/stubs/E_proc_Supplier_ws
 
